@@ -32,7 +32,9 @@ Namespace CPUScheduling
 
 			' Each state is recorded before Tick, so its timestamp is the tick it describes.
 			While Not simulation.HasEnded
-				result.Add(simulation.StepSimulation)
+				Dim state = simulation.StepSimulation
+				result.Add(state)
+				RaiseEvent SchedulerStateEchoed(Me, New SchedulerStateEchoedEventArgs With {.State = state})
 				simulation.Tick()
 			End While
 

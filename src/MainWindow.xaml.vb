@@ -6,9 +6,15 @@ Imports System.Globalization
 Namespace CPUScheduling
 Partial Public Class MainWindow
 
-    Private processes As List(Of Process)
-    Private rnd As Random
-    Private arrivalTimeSortDescription As ComponentModel.SortDescription
+    ' Created with the fields, since the CanExecute handlers may run inside InitializeComponent.
+    Private processes As New List(Of Process)
+    Private rnd As New Random
+    Private arrivalTimeSortDescription As New ComponentModel.SortDescription("ArrivalTime", ComponentModel.ListSortDirection.Ascending)
+
+    Public Sub New()
+        InitializeComponent()
+        ProcessesListBox.ItemsSource = processes
+    End Sub
 
     Private Sub AddProcess() Handles AddButton.Click
         ' Names come from the current count, so after a delete a new name can repeat an existing
@@ -51,6 +57,36 @@ Partial Public Class MainWindow
 
     Private Sub CanRunSimulation(sender As Object, e As CanExecuteRoutedEventArgs)
         e.CanExecute = Not processes.IsEmpty
+    End Sub
+
+    Private Sub RunProcessSimulation(sender As Object, e As ExecutedRoutedEventArgs)
+        Dim scheduler As CPUScheduler
+        If SjfRadioButton.IsChecked Then
+            scheduler = New ShortestJobFirstScheduler()
+        ElseIf SrtfRadioButton.IsChecked Then
+            scheduler = New ShortestJobFirstScheduler With {.IsPreemptive = True}
+        ElseIf RoundRobinRadioButton.IsChecked Then
+            scheduler = New RoundRobinScheduler With {.TimeQuantum = CType(FindResource("TimeQuantum"), IntegerSingleton).Value}
+        ElseIf PriorityRadioButton.IsChecked Then
+            scheduler = New PriorityScheduler(IsInvertedPriorityCheckBox.IsChecked) With {.IsPreemptive = IsPreemptivePriorityCheckBox.IsChecked}
+        Else
+            scheduler = New CPUScheduler()
+        End If
+
+        Dim simulatorResult As SimulatorResult
+        Try
+            simulatorResult = New CPUSimulator With {.Processes = processes}.RunSimulation(scheduler)
+        Catch ex As SchedulerTimeoutException
+            MessageBox.Show(Me, "The simulation timed out: a process never arrives (check for negative arrival times).", Title, MessageBoxButton.OK, MessageBoxImage.Warning)
+            Return
+        End Try
+
+        DisplayProcessesItemsControl.ItemsSource = simulatorResult.Result.ExecutedProcessGraph
+        RunTableItemsControl.ItemsSource = simulatorResult.StateTable
+        ' Turnaround is the time spent waiting plus the time spent running.
+        AverageWaitingTimeLabel.Content = "Average waiting time: " & processes.Average(Function(p) simulatorResult.Result.WaitingTime(p)).ToString("0.##")
+        AverageTurnaroundTimeLabel.Content = "Average turnaround time: " & processes.Average(Function(p) simulatorResult.Result.WaitingTime(p) + p.CPUTime).ToString("0.##")
+        MainTabControl.SelectedItem = RunTabItem
     End Sub
 
     Private Sub AutoSelect(sender As Object, e As RoutedEventArgs)
