@@ -282,14 +282,14 @@ namespace CPUScheduling
             // panelGantt
             // 
             this.panelGantt.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle;
-            this.panelGantt.Location = new System.Drawing.Point(12, 310);
+            this.panelGantt.Location = new System.Drawing.Point(12, 345);
             this.panelGantt.Name = "panelGantt";
             this.panelGantt.Size = new System.Drawing.Size(788, 150);
             this.panelGantt.TabIndex = 4;
             // 
             // buttonStart
             // 
-            this.buttonStart.Location = new System.Drawing.Point(12, 470);
+            this.buttonStart.Location = new System.Drawing.Point(12, 310);
             this.buttonStart.Name = "buttonStart";
             this.buttonStart.Size = new System.Drawing.Size(75, 25);
             this.buttonStart.TabIndex = 5;
@@ -299,7 +299,7 @@ namespace CPUScheduling
             // 
             // buttonStop
             // 
-            this.buttonStop.Location = new System.Drawing.Point(97, 470);
+            this.buttonStop.Location = new System.Drawing.Point(97, 310);
             this.buttonStop.Name = "buttonStop";
             this.buttonStop.Size = new System.Drawing.Size(75, 25);
             this.buttonStop.TabIndex = 6;
@@ -309,7 +309,7 @@ namespace CPUScheduling
             // 
             // buttonReset
             // 
-            this.buttonReset.Location = new System.Drawing.Point(182, 470);
+            this.buttonReset.Location = new System.Drawing.Point(182, 310);
             this.buttonReset.Name = "buttonReset";
             this.buttonReset.Size = new System.Drawing.Size(75, 25);
             this.buttonReset.TabIndex = 7;
