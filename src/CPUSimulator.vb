@@ -38,9 +38,8 @@ Namespace CPUScheduling
 				simulation.Tick()
 			End While
 
-			' Thrown whenever the clock reached Timeout, even if every process also terminated on
-			' that tick; the recorded states are then discarded.
-			If simulation.Scheduler.CurrentTimestamp >= Timeout Then
+			' Thrown only when the clock reached Timeout before every process terminated.
+			If simulation.Scheduler.CurrentTimestamp >= Timeout AndAlso simulation.Result.TerminatedProcesses.Count < simulation.Processes.Count Then
 				Throw New SchedulerTimeoutException()
 			End If
 

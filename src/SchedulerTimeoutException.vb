@@ -1,6 +1,6 @@
 Namespace CPUScheduling
 	''' <summary>
-	''' Raised by RunSimulation when the clock reaches Timeout.
+	''' Raised by RunSimulation when the clock reaches Timeout before every process has terminated.
 	''' </summary>
 	Public Class SchedulerTimeoutException
 		Inherits Exception
