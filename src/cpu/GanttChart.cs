@@ -43,7 +43,7 @@ namespace CPUScheduling.cpu
             {
                 ganttX = 10;
                 ganttY += 50;
-                if (ganttY + 20 > panel.Height)
+                if (ganttY + 40 > panel.Height)
                 {
                     panel.Height = ganttY + 50;
                 }
@@ -72,6 +72,9 @@ namespace CPUScheduling.cpu
                     ganttX + 5 - (job.JobNumber.ToString().Length * size / 2), ganttY + 20 - size);
             }
             ganttX += 11;
+            solidbrush.Dispose();
+            fontbrush.Dispose();
+            font.Dispose();
         }
 
         /// <summary>
