@@ -286,6 +286,7 @@ namespace CPUScheduling
             this.panelGantt.Name = "panelGantt";
             this.panelGantt.Size = new System.Drawing.Size(788, 150);
             this.panelGantt.TabIndex = 4;
+            this.panelGantt.Paint += new System.Windows.Forms.PaintEventHandler(this.panelGantt_Paint);
             // 
             // buttonStart
             // 

@@ -1,6 +1,7 @@
 using CPUScheduling.cpu;
 using CPUScheduling.misc;
 using System;
+using System.Collections.Generic;
 using System.Drawing;
 using System.Windows.Forms;
 
@@ -10,6 +11,7 @@ namespace CPUScheduling
     {
         private Simulation simulation = new Simulation();
         private GanttChart ganttChart = new GanttChart();
+        private List<Job> drawnJobs = new List<Job>();
 
         public Form1()
         {
@@ -72,6 +74,7 @@ namespace CPUScheduling
             buttonStop_Click(sender, e);
             simulation.reset();
             ganttChart.clear();
+            drawnJobs.Clear();
             panelGantt.Invalidate();
             listBoxReadyQueue.Items.Clear();
             refreshJobs();
@@ -91,6 +94,7 @@ namespace CPUScheduling
             {
                 ganttChart.addJob(job, simulation.Time, g, panelGantt);
             }
+            drawnJobs.Add(job);
             simulation.Time++;
             refreshJobs();
             listBoxReadyQueue.Items.Clear();
@@ -102,6 +106,18 @@ namespace CPUScheduling
             if (simulation.Finished)
             {
                 buttonStop_Click(sender, e);
+            }
+        }
+
+        /// <summary>
+        /// Draws the units so far again whenever the panel is repainted, as when it grows by a row.
+        /// </summary>
+        private void panelGantt_Paint(object sender, PaintEventArgs e)
+        {
+            ganttChart.clear();
+            for (int i = 0; i < drawnJobs.Count; i++)
+            {
+                ganttChart.addJob(drawnJobs[i], i, e.Graphics, panelGantt);
             }
         }
 
