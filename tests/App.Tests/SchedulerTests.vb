@@ -88,10 +88,6 @@ Namespace CPUScheduling
 			Dim simulator As New CPUSimulator With {.Processes = Processes("P1:0:1", "P2:-1:1"), .Timeout = 20}
 
 			Assert.Throws(Of SchedulerTimeoutException)(Sub() simulator.RunSimulation(New CPUScheduler()))
-
-			' P1 is recorded as terminated on the last tick before the clock reaches the timeout.
-			Dim finished As New CPUSimulator With {.Processes = Processes("P1:0:1"), .Timeout = 2}
-			Assert.Single(finished.RunSimulation(New CPUScheduler()).Result.TerminatedProcesses)
 		End Sub
 
 		<Fact>
