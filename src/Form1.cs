@@ -1,7 +1,6 @@
 using CPUScheduling.cpu;
 using CPUScheduling.misc;
 using System;
-using System.Collections.Generic;
 using System.Drawing;
 using System.Windows.Forms;
 
@@ -11,7 +10,6 @@ namespace CPUScheduling
     {
         private Simulation simulation = new Simulation();
         private GanttChart ganttChart = new GanttChart();
-        private List<Job> drawnJobs = new List<Job>();
 
         public Form1()
         {
@@ -74,7 +72,6 @@ namespace CPUScheduling
             buttonStop_Click(sender, e);
             simulation.reset();
             ganttChart.clear();
-            drawnJobs.Clear();
             panelGantt.Invalidate();
             listBoxReadyQueue.Items.Clear();
             refreshJobs();
@@ -94,7 +91,6 @@ namespace CPUScheduling
             {
                 ganttChart.addJob(job, simulation.Time, g, panelGantt);
             }
-            drawnJobs.Add(job);
             simulation.Time++;
             refreshJobs();
             listBoxReadyQueue.Items.Clear();
@@ -114,11 +110,7 @@ namespace CPUScheduling
         /// </summary>
         private void panelGantt_Paint(object sender, PaintEventArgs e)
         {
-            ganttChart.clear();
-            for (int i = 0; i < drawnJobs.Count; i++)
-            {
-                ganttChart.addJob(drawnJobs[i], i, e.Graphics, panelGantt);
-            }
+            ganttChart.redraw(e.Graphics, panelGantt);
         }
 
         private void refreshJobs()

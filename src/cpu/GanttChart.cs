@@ -30,6 +30,19 @@ namespace CPUScheduling.cpu
             draw(job, g, panel);
         }
 
+        /// <summary>
+        /// Draws every unit added since the last clear again, as when the panel is repainted.
+        /// </summary>
+        public void redraw(Graphics g, Panel panel)
+        {
+            List<Job> jobs = list;
+            clear();
+            foreach (Job job in jobs)
+            {
+                addJob(job, 0, g, panel);
+            }
+        }
+
         private void draw(Job job, Graphics g, Panel panel)
         {
             SolidBrush solidbrush;
