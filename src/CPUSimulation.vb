@@ -175,7 +175,7 @@ Namespace CPUScheduling
 
 		Public Function HasEnded() As Boolean
 			' True when every process has terminated or the clock reaches Timeout.
-			Return If(Processes.Count = Result.TerminatedProcesses.Count OrElse Scheduler.CurrentTimestamp >= Timeout, True, False)
+			Return Processes.Count = Result.TerminatedProcesses.Count OrElse Scheduler.CurrentTimestamp >= Timeout
 		End Function
 
 
